@@ -52,12 +52,13 @@ Public Class Main
 
         ' A raw IGMP socket sends the buffer as the IP payload; the system builds the IP header
         ' toward 224.0.0.1.
-        Dim mySocket As New System.Net.Sockets.Socket(dstAddress.AddressFamily, System.Net.Sockets.SocketType.Raw, ProtocolType.Igmp)
-        ' Binding sets the source address the query leaves from.
-        mySocket.Bind(srcEndPoint)
+        Using mySocket As New System.Net.Sockets.Socket(dstAddress.AddressFamily, System.Net.Sockets.SocketType.Raw, ProtocolType.Igmp)
+            ' Binding sets the source address the query leaves from.
+            mySocket.Bind(srcEndPoint)
 
-        ' Envoi du datagramme
-        mySocket.SendTo(buffer, dstEndPoint)
+            ' Envoi du datagramme
+            mySocket.SendTo(buffer, dstEndPoint)
+        End Using
 
         ' Counts packets, so each double query adds 2.
         NbSent += 1

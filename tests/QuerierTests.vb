@@ -50,9 +50,11 @@ Public Class QuerierTests
         Using capture = OpenCapture(), form As New Main()
             form.Show()
             form.cbAddresses.SelectedIndex = 1
+            Dim openFiles = IO.Directory.GetFiles("/proc/self/fd").Length
             form.bSendNow.PerformClick()
             Assert.Equal({lan(0), lan(0), lan(1), lan(1)}, ReadQueries(capture, 4))
             Assert.Equal("Packets sent: 4", form.lNbSent.Text)
+            Assert.Equal(openFiles, IO.Directory.GetFiles("/proc/self/fd").Length) ' each query's socket is closed
         End Using
     End Sub
 
